@@ -297,7 +297,7 @@ Partial Class frmInput
         Me.lblDipOrRvs.Name = "lblDipOrRvs"
         Me.lblDipOrRvs.Size = New System.Drawing.Size(100, 18)
         Me.lblDipOrRvs.TabIndex = 21
-        Me.lblDipOrRvs.Text = "Dip (degrees)"
+        Me.lblDipOrRvs.Text = "Reverse Depth"
         '
         'lblRow1
         '

@@ -115,7 +115,6 @@ Partial Class frmMain
         '
         'mnuSaveParms
         '
-        Me.mnuSaveParms.Enabled = False
         Me.mnuSaveParms.Index = 0
         Me.mnuSaveParms.Text = "&Model Parameters"
         '
@@ -134,7 +133,6 @@ Partial Class frmMain
         '
         'mnuSaveAsParms
         '
-        Me.mnuSaveAsParms.Enabled = False
         Me.mnuSaveAsParms.Index = 0
         Me.mnuSaveAsParms.Text = "&Model Parameters"
         '

@@ -191,6 +191,8 @@ Public Class frmMain
             StatusBar.Text = "View and edit data"
             Dim FormInput As New frmInput
             FormInput.ShowDialog()
+            ' A cancelled edit leaves ChkErr set; it is cleared so that it does not stop the next print.
+            ChkErr = 0
             StatusBar.Text = "Select a menu item"
 
         ElseIf sender Is Me.mnuExit Then

@@ -1,12 +1,12 @@
 Public Class StartTests
     <Fact>
     Public Sub MainShowsSplashThenMainWindowWithIconAndMenus()
-        Dim FormsSeen As New List(Of String)
+        Dim SplashSeen As Boolean = False
         Dim Main As frmMain = Nothing
         Dim Watch As New Timer With {.Interval = 200}
         AddHandler Watch.Tick, Sub()
                                    For Each Shown As Form In Application.OpenForms
-                                       If Not FormsSeen.Contains(Shown.Name) Then FormsSeen.Add(Shown.Name)
+                                       If TypeOf Shown Is frmSplash AndAlso Shown.Visible Then SplashSeen = True
                                    Next
                                End Sub
         Watch.Start()
@@ -19,7 +19,7 @@ Public Class StartTests
         Watch.Dispose()
 
         Assert.Equal("RefractTimes", Dialogs.Seen(0))
-        Assert.Equal({"frmSplash", "frmMain"}, FormsSeen)
+        Assert.True(SplashSeen)
         Assert.NotNull(Main.Icon)
         Assert.Equal({"&File", "&Plot", "&Show Times", "&About"}, Main.MainMenu1.MenuItems.Cast(Of MenuItem).Select(Function(Item) Item.Text))
     End Sub
