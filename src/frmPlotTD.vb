@@ -1308,11 +1308,11 @@ Public Class frmPlotTD
 
             For j = 2 To Layers
                 For i = 1 To Phones + 1
-                    If ForTime(i, j) < ForTime(i, j - 1) Then
+                    If ForTime(i, j) < FwdArrivals(i) Then
                         FwdArrivals(i) = ForTime(i, j)
                         FwdLayerNum(i) = j
                     End If
-                    If RvsTime(i, j) < RvsTime(i, j - 1) Then
+                    If RvsTime(i, j) < RvsArrivals(i) Then
                         RvsArrivals(i) = RvsTime(i, j)
                         RvsLayerNum(i) = j
                     End If
