@@ -103,7 +103,7 @@ Public Class frmPlotTD
                         lblGeoNum.Text = "  Geophone Number: " & (Phones + 1 - i).ToString
                         ' The reverse arrays count stations from the reverse shot, which is why
                         ' the geophone number above is Phones + 1 - i.
-                        lblOffset.Text = "  Offset: " & (SprdLen - PhoneSpacing(i)).ToString("#,##0.0") & Dlbl
+                        lblOffset.Text = "  Offset: " & PhoneSpacing(Phones + 1 - i).ToString("#,##0.0") & Dlbl
                         lblArrTime.Text = "  Arrival Time: " _
                             & RvsArrivals(i).ToString("##0.0") & " msec"
                         lblLayerNum.Text = "  Computed Layer Number: " _
@@ -445,7 +445,7 @@ Public Class frmPlotTD
             e.Graphics.FillRectangle(Brushes.Blue, New RectangleF(BgnPntD, Sz))
         Next
         For i = 1 To Phones
-            DistCoor = XP + PgWth * ((SprdLen - PhoneSpacing(i)) / SprdLen)
+            DistCoor = XP + PgWth * (PhoneSpacing(Phones + 1 - i) / SprdLen)
             TimeCoor = YP - PgHt * (RvsArrivals(i) / MaxTime)
             EndPntR = New PointF(DistCoor - HalfSz, TimeCoor - HalfSz)
             e.Graphics.FillRectangle(Brushes.Red, New RectangleF(EndPntR, Sz))
@@ -610,9 +610,9 @@ Public Class frmPlotTD
         For i = 1 To Phones + 1
             'for reverse shot times
             If i < Phones + 1 Then
-                ' Reverse points are mirrored about the spread. The reverse shot's own station
-                ' sits at x = 0.
-                X = (DistAxisLen * ((SprdLen - PhoneSpacing(i)) / SprdLen))
+                ' Reverse station i is geophone Phones + 1 - i and is drawn at that geophone. The
+                ' last station, the forward shot, sits at x = 0.
+                X = (DistAxisLen * (PhoneSpacing(Phones + 1 - i) / SprdLen))
             Else
                 X = 0
             End If
@@ -1038,7 +1038,7 @@ Public Class frmPlotTD
                 ' This is the direct-wave time in the top layer, t = x / v1. It is the starting
                 ' candidate for the first arrival at every station.
                 ForTime(i, 1) = onedthk / v(1)            'Sum of the times of first arrival from layer 1
-                RvsTime(i, 1) = ForTime(i, 1)           'Assign reverse shot same time as forward shot
+                RvsTime(i, 1) = (SprdLen - PhoneSpacing(n - i)) / v(1) 'Reverse station i is geophone n - i, this far from the reverse shot
             Next
 
 #End Region
