@@ -537,12 +537,11 @@ Public Class frmGeoSec
             Dim FileToPrint As String
             If TTFileName = "" Then : FileName = ("Arrival Times Not Saved!") : Else : FileName = TTFileName : End If
             If TTFileName.Length > 40 Then
-                ' Keeps the first three characters and everything from the last backslash on. A
-                ' long path ending in "\line1.dat" prints as its first three characters, then
-                ' "....", then "\line1.dat". A name over 40 characters with no backslash makes
-                ' Substring throw, and PrintDoc.Print passes that exception to the Catch in
-                ' cmdPrint_Click.
-                FileToPrint = TTFileName.Substring(0, 3) & "...." & TTFileName.Substring(TTFileName.LastIndexOf("\"))
+                ' Keeps the first three characters and everything from the last path separator
+                ' on ("\" on Windows, "/" under Mono on Linux). A long path ending in
+                ' "\line1.dat" prints as its first three characters, then "....", then
+                ' "\line1.dat".
+                FileToPrint = TTFileName.Substring(0, 3) & "...." & TTFileName.Substring(TTFileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
                 e.Graphics.DrawString("File Name:  " & FileToPrint, LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
             Else
                 e.Graphics.DrawString("File Name:  " & FileName, LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)

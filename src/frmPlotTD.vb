@@ -485,9 +485,9 @@ Public Class frmPlotTD
                     ActuFile = TTFileName
                 End If
                 ' A path longer than 40 characters keeps its first 3 characters and the part from
-                ' the last backslash onward.
+                ' the last path separator onward.
                 If TTFileName.Length > 40 Then
-                    PFile = TTFileName.Substring(0, 3) & "...." & TTFileName.Substring(TTFileName.LastIndexOf("\"))
+                    PFile = TTFileName.Substring(0, 3) & "...." & TTFileName.Substring(TTFileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
                     e.Graphics.DrawString("File Name:  " & PFile, DataBF, New SolidBrush(Color.Black), XstartPage, YstartPage)
                 Else
                     e.Graphics.DrawString("File Name:  " & ActuFile, DataBF, New SolidBrush(Color.Black), XstartPage, YstartPage)

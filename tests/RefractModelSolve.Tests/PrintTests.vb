@@ -43,6 +43,8 @@ Public Class PrintTests
     <Fact>
     Public Sub GeosectionPrintsWithAndWithoutTheReport()
         Models.Open(Models.FlatModel)
+        ' A saved times file whose path is over 40 characters is shortened in the report.
+        TTFileName = IO.Path.Combine(IO.Path.GetTempPath(), "a-long-travel-times-file-name-for-the-report.tt")
         Dim GeoSec As New frmGeoSec
         GeoSec.Show()
         Dim Seen As New List(Of String)
@@ -62,6 +64,7 @@ Public Class PrintTests
     <Fact>
     Public Sub TimeDistanceCurvePrintsWithAndWithoutTheReport()
         Models.Open(Models.FlatModel)
+        TTFileName = ""      ' as frmMain_Load leaves it while no times are saved
         Dim TD As New frmPlotTD
         TD.Show()
         Dim Seen As New List(Of String)
