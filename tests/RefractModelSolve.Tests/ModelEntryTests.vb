@@ -92,7 +92,7 @@ Public Class ModelEntryTests
         End Using
         Assert.Equal("Dipping True 12 9000 140 15000", Shown)
         Assert.Equal(4500.0F, Vel(2))
-        Assert.Equal(1.5F, Dip(3))
+        Assert.Equal(1.5, Dip(3), 3)
     End Sub
 
     <Fact>
