@@ -96,6 +96,15 @@ Public Class ModelEntryTests
     End Sub
 
     <Fact>
+    Public Sub CancelledViewAndEditLeavesNoErrorForTheNextOperation()
+        Models.Open(Models.FlatModel)
+        Using New Answerer("Cancel")
+            Call New frmMain().mnuViewEdit.PerformClick()
+        End Using
+        Assert.Equal(0, ChkErr)
+    End Sub
+
+    <Fact>
     Public Sub EmptyFieldOrVelocityInversionKeepsTheFormOpenAndTheEarlierModel()
         Models.Open(Models.FlatModel)
         Dim Entry As New frmInput
