@@ -23,8 +23,7 @@ Public Class PrintTests
             Print.PerformClick()
             Seen.AddRange(Dialogs.Seen)
         End Using
-        Dim Pages = Preview.GetPreviewPageInfo().Select(Function(Page) New Bitmap(Page.Image)).ToArray()
-        Return Pages
+        Return Preview.GetPreviewPageInfo().Select(Function(Page) New Bitmap(Page.Image)).ToArray()
     End Function
 
     ''' <summary>Dark pixels in the lower half of the page, where only the model report is printed.</summary>
@@ -32,7 +31,8 @@ Public Class PrintTests
         Dim Count As Integer = 0
         For Y As Integer = Page.Height \ 2 To Page.Height - 1
             For X As Integer = 0 To Page.Width - 1
-                If Page.GetPixel(X, Y).GetBrightness() < 0.5 AndAlso Page.GetPixel(X, Y).A > 0 Then Count += 1
+                Dim Pixel As Color = Page.GetPixel(X, Y)
+                If Pixel.GetBrightness() < 0.5 AndAlso Pixel.A > 0 Then Count += 1
             Next
         Next
         Return Count

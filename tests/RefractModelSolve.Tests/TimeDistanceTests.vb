@@ -5,7 +5,7 @@
 Public Class TimeDistanceTests
 
     ''' <summary>Opens the model and shows its curve as Plot > Time-Distance Curve does.</summary>
-    Private Shared Function Plot(ByVal Model As String) As frmPlotTD
+    Friend Shared Function Plot(ByVal Model As String) As frmPlotTD
         Models.Open(Model)
         Dim TD As New frmPlotTD
         TD.Show()

@@ -5,10 +5,7 @@ Public Class TimesTests
 
     ''' <summary>Computes the times as Plot > Time-Distance Curve does.</summary>
     Private Shared Sub ComputeTimes()
-        Models.Open(Models.UnequalOffsets)
-        Dim TD As New frmPlotTD
-        TD.Show()
-        TD.Close()
+        TimeDistanceTests.Plot(Models.UnequalOffsets).Close()
     End Sub
 
     <Fact>
