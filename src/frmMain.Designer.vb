@@ -115,6 +115,7 @@ Partial Class frmMain
         '
         'mnuSaveParms
         '
+        Me.mnuSaveParms.Enabled = False
         Me.mnuSaveParms.Index = 0
         Me.mnuSaveParms.Text = "&Model Parameters"
         '

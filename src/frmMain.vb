@@ -120,6 +120,7 @@ Public Class frmMain
                     Else
                         ModelFileName = Me.OpenFileDialog.FileName
                         mnuSave.Enabled = True
+                        mnuSaveParms.Enabled = True
                         mnuSaveAs.Enabled = True
                         mnuViewEdit.Enabled = True
                         mnuTimes.Enabled = False
@@ -157,6 +158,13 @@ Public Class frmMain
                 If dialogresultfromSaveFile = DialogResult.OK Then
                     ModelFileName = Me.SaveFileDialog.FileName
                     Call WriteModelFile()
+                    ' WriteModelFile reports a failed write through ChkErr; only a written file
+                    ' enables Save > Model Parameters.
+                    If ChkErr <> 0 Then
+                        ChkErr = 0
+                    Else
+                        mnuSaveParms.Enabled = True
+                    End If
                 ElseIf dialogresultfromSaveFile = DialogResult.Cancel Then
                     StatusBar.Text = "Select a menu item"
                     Exit Sub

@@ -41,6 +41,17 @@ Public Class ModelEntryTests
         Assert.Equal(20.0F, FwdThick(2))
         Assert.Equal(RvsDepth(2) - RvsDepth(1), RvsThick(2), 3)
         Assert.True(Main.mnuPlot.Enabled AndAlso Main.mnuSave.Enabled AndAlso Main.mnuSaveAsParms.Enabled AndAlso Main.mnuViewEdit.Enabled)
+
+        ' The new model has no file yet: Save > Model Parameters waits for Save As, then rewrites that file.
+        Assert.False(Main.mnuSaveParms.Enabled)
+        Main.SaveFileDialog.FileName = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mod")
+        Using New Answerer("Save")
+            Main.mnuSaveAsParms.PerformClick()
+        End Using
+        Assert.True(Main.mnuSaveParms.Enabled)
+        ProjTitle = "Saved again"
+        Main.mnuSaveParms.PerformClick()
+        Assert.StartsWith("""Saved again"",", IO.File.ReadAllText(Main.SaveFileDialog.FileName))
     End Sub
 
     <Fact>
