@@ -37,6 +37,7 @@ Public Class frmGeoSec
             PrintDialog.PrinterSettings = New System.Drawing.Printing.PrinterSettings
             DlgResult = PrintDialog.ShowDialog
             If DlgResult = DialogResult.OK Then
+                PrintDoc.PrinterSettings = PrintDialog.PrinterSettings
                 PrintDoc.Print()
             ElseIf DlgResult = DialogResult.Cancel Then
                 Exit Sub

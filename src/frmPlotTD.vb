@@ -1410,6 +1410,7 @@ Public Class frmPlotTD
                 Dim Result As DialogResult = PrintDialog.ShowDialog()
                 ' See if OK was pressed.
                 If Result = DialogResult.OK Then
+                    PrintDoc.PrinterSettings = PrintDialog.PrinterSettings
                     ' Print the document.
                     PrintDoc.Print()
                     Return

@@ -6,7 +6,7 @@ Imports System.Drawing.Printing
 ''' </summary>
 Public Class PrintTests
 
-    ''' <summary>Clicks Print and answers: graph only or with the report, the suggested axes, OK.</summary>
+    ''' <summary>Clicks Print and answers: graph only or with the report, the suggested axes, OK; two copies in the print dialog.</summary>
     Private Shared Function PrintPages(ByVal Print As Button, ByVal Doc As PrintDocument, ByVal Report As Boolean, ByVal Seen As List(Of String)) As Bitmap()
         Dim Preview As New PreviewPrintController
         Doc.PrintController = Preview
@@ -17,6 +17,7 @@ Public Class PrintTests
                                                   ElseIf TypeOf Dialog Is frmAxesDim Then
                                                       Answerer.Press(Dialog, "Accept")
                                                   Else
+                                                      If Dialog.Text = "Print" Then TwoCopies(Dialog)
                                                       Answerer.Press(Dialog, "OK")
                                                   End If
                                               End Sub)
@@ -25,6 +26,12 @@ Public Class PrintTests
         End Using
         Return Preview.GetPreviewPageInfo().Select(Function(Page) New Bitmap(Page.Image)).ToArray()
     End Function
+
+    Private Shared Sub TwoCopies(ByVal Parent As Control)
+        For Each Child As Control In Parent.Controls
+            If TypeOf Child Is NumericUpDown Then CType(Child, NumericUpDown).Value = 2 Else TwoCopies(Child)
+        Next
+    End Sub
 
     ''' <summary>Dark pixels in the lower half of the page, where only the model report is printed.</summary>
     Private Shared Function ReportInk(ByVal Page As Bitmap) As Integer
@@ -58,6 +65,8 @@ Public Class PrintTests
         Assert.Single(GraphOnly)
         Assert.True(ReportInk(WithReport(0)) > 100)
         Assert.Equal(0, ReportInk(GraphOnly(0)))
+        ' The copies chosen in the print dialog reach the document.
+        Assert.Equal(2S, GeoSec.PrintDoc.PrinterSettings.Copies)
         GeoSec.Close()
     End Sub
 
@@ -73,6 +82,7 @@ Public Class PrintTests
         Assert.Equal({"Select What to Print", Axes, "Page Setup", "Print", "Select What to Print", Axes, "Page Setup", "Print"}, Seen)
         Assert.True(ReportInk(WithReport(0)) > 100)
         Assert.Equal(0, ReportInk(GraphOnly(0)))
+        Assert.Equal(2S, TD.PrintDoc.PrinterSettings.Copies)
         TD.Close()
     End Sub
 
