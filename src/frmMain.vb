@@ -249,7 +249,8 @@ Public Class frmMain
     ''' <summary>
     ''' Everything is read into temporary variables and checked first. Shared model state is
     ''' assigned only after every check passes. On a failed check ChkErr is 1 and the earlier model
-    ''' stays in place.
+    ''' stays in place. Only the reverse depths are checked (by ComputeRvsDepths) after the model is
+    ''' assigned; when they fail, ChkErr is 1 as well, but the earlier model is already replaced.
     ''' </summary>
     Sub ReadModelFile(ByVal CurrentFile As String)
         Dim TotLayers As Integer
@@ -455,11 +456,12 @@ Public Class frmMain
             ' with RvsOffset 10, it is 30.
             SprdLen = PhoneSpacing(Phones) + RvsOffset
 
-            ' ComputeRvsDepths reports failure through ChkErr. ChkErr is then cleared, and the
-            ' thicknesses and ModEntered are left unset.
+            ' ComputeRvsDepths reports failure through ChkErr, which is cleared first so that a flag
+            ' left by an earlier failure is not taken for this one. On failure ChkErr stays 1 for
+            ' the caller, and the thicknesses and ModEntered are left unset.
+            ChkErr = 0
             Call ComputeRvsDepths()
             If ChkErr <> 0 Then
-                ChkErr = 0
                 Exit Sub
             End If
 

@@ -145,5 +145,15 @@ Public Class ModelEntryTests
         ChkErr = 0
         Assert.Equal("Flat", ProjTitle)
         Assert.Equal("M", Units)
+
+        ' File > Open does not take a file whose dip lifts the first interface above the surface.
+        Dim Main As New frmMain
+        Main.OpenFileDialog.FileName = Models.ModFile("""Steep"",""M"",1,12,5,5,10,800,10,10,2400")
+        Using Dialogs As New Answerer(Answer:=Sub(Dialog) Answerer.Press(Dialog, If(Dialog.Text = "Open", "Open", "OK")))
+            Main.mnuOpen.PerformClick()
+            Assert.Equal({"Open", "Computed reverse depth using the given dip for the first interface is above the ground surface!"}, Dialogs.Seen)
+        End Using
+        Assert.False(Main.mnuPlot.Enabled OrElse Main.mnuSave.Enabled)
+        Assert.Equal(0, ChkErr)
     End Sub
 End Class
