@@ -347,6 +347,9 @@ Public Class frmPlotTD
         TimeScale = 10                      'Time scale 10 msec, or 20 msec if MaxTime > 160
         If MaxTime > 160 Then TimeScale = 20
         TickNum = Int(MaxTime / TimeScale)  'Number of ticks on the axis
+        ' A MaxTime between two steps (550 with 20 ms ticks) is raised to the next step (560), so
+        ' that the tick labels and the plotted points share one scale.
+        If TickNum * TimeScale < MaxTime Then TickNum = TickNum + 1 : MaxTime = TickNum * TimeScale
         TickLen = PgHt / TickNum            'Length of ticks on graph (inches)
         YP = YP + PgHt              'Starting y-point of time axis
         For i = 0 To TickNum

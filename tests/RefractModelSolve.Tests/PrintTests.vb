@@ -87,6 +87,19 @@ Public Class PrintTests
     End Sub
 
     <Fact>
+    Public Sub PrintedTimeTicksReachTheTimeScaleOfThePoints()
+        ' The shot-to-shot time, 120 m at 230 m/s, is 522 ms: GetMaxTime gives 550, between two 20 ms ticks.
+        Models.Open("""Slow"",""M"",1,12,5,5,10,230,100,0,5000")
+        Dim TD As New frmPlotTD
+        TD.Show()
+        Dim PointScale As Single
+        AddHandler TD.PrintDoc.PrintPage, Sub(sender, e) PointScale = Reach.Field(Of Single)(TD, "MaxTime")
+        PrintPages(TD.cmdPrint, TD.PrintDoc, False, New List(Of String))
+        TD.Close()
+        Assert.Equal(560.0F, PointScale)
+    End Sub
+
+    <Fact>
     Public Sub CancelInPrintSelectionPrintsNothing()
         Models.Open(Models.FlatModel)
         Dim GeoSec As New frmGeoSec
