@@ -91,11 +91,13 @@ Public Class frmMain
                     Exit Sub
                 End If
             Else
-                ' A new model disables the times listing. Only the time-distance branch below
-                ' turns it back on.
+                ' A new model disables the listing and saving of the earlier model's times. Only the
+                ' time-distance branch below turns them back on.
                 mnuSave.Enabled = True
                 mnuSaveAs.Enabled = True
                 mnuTimes.Enabled = False
+                mnuSaveTimes.Enabled = False
+                mnuSaveAsTimes.Enabled = False
                 mnuPlot.Enabled = True
                 mnuViewEdit.Enabled = True
                 StatusBar.Text = "Select a menu item"
@@ -124,6 +126,8 @@ Public Class frmMain
                         mnuSaveAs.Enabled = True
                         mnuViewEdit.Enabled = True
                         mnuTimes.Enabled = False
+                        mnuSaveTimes.Enabled = False
+                        mnuSaveAsTimes.Enabled = False
                         mnuPlot.Enabled = True
                     End If
                 ElseIf dialogresultfromOpenFile = DialogResult.Cancel Then
@@ -199,6 +203,12 @@ Public Class frmMain
             StatusBar.Text = "View and edit data"
             Dim FormInput As New frmInput
             FormInput.ShowDialog()
+            ' An accepted edit (ChkErr 0) is a new model, whose times are not computed yet.
+            If ChkErr = 0 Then
+                mnuTimes.Enabled = False
+                mnuSaveTimes.Enabled = False
+                mnuSaveAsTimes.Enabled = False
+            End If
             ' A cancelled edit leaves ChkErr set; it is cleared so that it does not stop the next print.
             ChkErr = 0
             StatusBar.Text = "Select a menu item"

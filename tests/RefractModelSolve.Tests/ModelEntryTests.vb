@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class ModelEntryTests
 
-    Private Shared Sub Fill(ByVal Entry As frmInput, ByVal ByDip As Boolean, ByVal Third1 As String, ByVal Third2 As String)
+    Friend Shared Sub Fill(ByVal Entry As frmInput, ByVal ByDip As Boolean, ByVal Third1 As String, ByVal Third2 As String)
         Entry.txtTitle.Text = "Entered"
         Entry.optMetric.Checked = True
         Entry.txtInterfaces.Text = "2"

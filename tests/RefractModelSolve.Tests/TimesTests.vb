@@ -32,6 +32,24 @@ Public Class TimesTests
     End Sub
 
     <Fact>
+    Public Sub NewOpenedOrEditedModelLeavesNoEarlierTimesToListOrSave()
+        Models.Open(Models.FlatModel)
+        Dim Main As New frmMain
+        Main.OpenFileDialog.FileName = Models.ModFile(Models.UnequalOffsets)
+        Using New Answerer(Answer:=Sub(Dialog)
+                                       If TypeOf Dialog Is frmInput AndAlso Not ModEntered Then ModelEntryTests.Fill(CType(Dialog, frmInput), True, "0", "0")
+                                       Answerer.Press(Dialog, If(TypeOf Dialog Is frmPlotTD, "Close", If(TypeOf Dialog Is frmInput, "Accept", "Open")))
+                                   End Sub)
+            For Each Change In {Main.mnuNew, Main.mnuOpen, Main.mnuViewEdit}
+                Main.mnuTDCurve.PerformClick()
+                Assert.True(Main.mnuTimes.Enabled AndAlso Main.mnuSaveTimes.Enabled AndAlso Main.mnuSaveAsTimes.Enabled)
+                Change.PerformClick()
+                Assert.False(Main.mnuTimes.Enabled OrElse Main.mnuSaveTimes.Enabled OrElse Main.mnuSaveAsTimes.Enabled, Change.Text)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PrintingTheTimesRendersThePage()
         ComputeTimes()
         Dim List As New frmListTimes
