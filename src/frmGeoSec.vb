@@ -101,7 +101,7 @@ Public Class frmGeoSec
         Dim DepthTitle As String
         Dim AxisPen As New Pen(Color.Black, 1)
         Dim AxesTicLen, AxesTics As Short
-        Dim TickSpcY As Integer
+        Dim TickSpcY As Single
         Dim Length, X, Y As Integer
         Dim DepthLabel As String
         Dim DepthFont As New Font("Microsoft Sans Serif", 8, FontStyle.Bold)
@@ -310,6 +310,8 @@ Public Class frmGeoSec
                 Plt.DrawString(Legend, Fonte, New SolidBrush(Color.White), LegendX, LegendY)
             End If
         Next Layer
+        'Dispose the objects:
+        Plt.Dispose() : Fonte.Dispose() : AxisPen.Dispose()
     End Sub
     Private Sub frmGeoSec_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Try
@@ -607,10 +609,14 @@ Public Class frmGeoSec
             mRight = PltLeft + GraphicWidth : mBottom = NewY + LineHeight
             e.Graphics.DrawRectangle(Pen, mLeft, mTop, GraphicWidth, mBottom - mTop)
         End If
+        Pen.Dispose() : TitleFont.Dispose() : AxisFont.Dispose() : LabelFont.Dispose() : LegendFont.Dispose()
     End Sub
     Private Function GetGraphicsObject(ByVal PltWindow As PictureBox) As Graphics
         Dim WindowImage As New Bitmap(PltWindow.Width, PltWindow.Height)
+        ' The image of the previous paint is released once the new one has replaced it.
+        Dim OldImage As Image = PltWindow.Image
         PltWindow.Image = WindowImage
+        If OldImage IsNot Nothing Then OldImage.Dispose()
         Dim Plt As Graphics = Graphics.FromImage(WindowImage)
         Return Plt
     End Function

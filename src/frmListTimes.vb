@@ -149,28 +149,28 @@ Public Class frmListTimes
 
             For i = 0 To Phones + 1
                 If i = 0 Then 'print forward line data
-                    e.Graphics.DrawString("Forward", pFont, New SolidBrush(Color.Black), xOffset - 0.2F, PrintLocY)
-                    e.Graphics.DrawString(temp.ToString("###0.0").PadLeft(6, " "c), pFont, New SolidBrush(Color.Black), xFwdTime, PrintLocY)
-                    e.Graphics.DrawString(temp.ToString("###0.#0").PadLeft(7, " "c), pFont, New SolidBrush(Color.Black), xRvsTime, PrintLocY)
+                    e.Graphics.DrawString("Forward", pFont, Brushes.Black, xOffset - 0.2F, PrintLocY)
+                    e.Graphics.DrawString(temp.ToString("###0.0").PadLeft(6, " "c), pFont, Brushes.Black, xFwdTime, PrintLocY)
+                    e.Graphics.DrawString(temp.ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xRvsTime, PrintLocY)
 
                     ' The forward shot row shows the reverse arrival at the forward shot point,
                     ' RvsArrivals(Phones + 1).
                     e.Graphics.DrawString( _
                     RvsArrivals(Phones + 1).ToString("###0.#0").PadLeft(7, " "c), _
-                    pFont, New SolidBrush(Color.Black), xAvg, PrintLocY)
+                    pFont, Brushes.Black, xAvg, PrintLocY)
                 ElseIf i > 0 And i <= Phones Then 'print geophone text
-                    e.Graphics.DrawString(i.ToString("##").PadLeft(2, " "c), pFont, New SolidBrush(Color.Black), xOffset, PrintLocY)
-                    e.Graphics.DrawString(PhoneSpacing(i).ToString("###0.0").PadLeft(6, " "c), pFont, New SolidBrush(Color.Black), xFwdTime, PrintLocY)
-                    e.Graphics.DrawString(FwdArrivals(i).ToString("###0.#0").PadLeft(7, " "c), pFont, New SolidBrush(Color.Black), xRvsTime, PrintLocY)
+                    e.Graphics.DrawString(i.ToString("##").PadLeft(2, " "c), pFont, Brushes.Black, xOffset, PrintLocY)
+                    e.Graphics.DrawString(PhoneSpacing(i).ToString("###0.0").PadLeft(6, " "c), pFont, Brushes.Black, xFwdTime, PrintLocY)
+                    e.Graphics.DrawString(FwdArrivals(i).ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xRvsTime, PrintLocY)
                     ' n is Phones + 1, so this matches the reversed indexing used for the grid.
-                    e.Graphics.DrawString(RvsArrivals(n - i).ToString("###0.#0").PadLeft(7, " "c), pFont, New SolidBrush(Color.Black), xAvg, PrintLocY)
+                    e.Graphics.DrawString(RvsArrivals(n - i).ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xAvg, PrintLocY)
                 ElseIf i = Phones + 1 Then 'print reverse line data
-                    e.Graphics.DrawString("Reverse", pFont, New SolidBrush(Color.Black), xOffset - 0.2F, PrintLocY)
-                    e.Graphics.DrawString(SprdLen.ToString("###0.0").PadLeft(6, " "c), pFont, New SolidBrush(Color.Black), xFwdTime, PrintLocY)
+                    e.Graphics.DrawString("Reverse", pFont, Brushes.Black, xOffset - 0.2F, PrintLocY)
+                    e.Graphics.DrawString(SprdLen.ToString("###0.0").PadLeft(6, " "c), pFont, Brushes.Black, xFwdTime, PrintLocY)
                     ' The reverse shot row shows the forward arrival at the reverse shot point,
                     ' FwdArrivals(Phones + 1).
-                    e.Graphics.DrawString(FwdArrivals(i).ToString("###0.#0").PadLeft(7, " "c), pFont, New SolidBrush(Color.Black), xRvsTime, PrintLocY)
-                    e.Graphics.DrawString(temp.ToString("###0.#0").PadLeft(7, " "c), pFont, New SolidBrush(Color.Black), xAvg, PrintLocY)
+                    e.Graphics.DrawString(FwdArrivals(i).ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xRvsTime, PrintLocY)
+                    e.Graphics.DrawString(temp.ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xAvg, PrintLocY)
                 End If
                 ' Rows step 0.15 in apart.
                 PrintLocY = PrintLocY + NewLineSpace * 0.75F 'shortest spacing is line height
@@ -183,5 +183,6 @@ Public Class frmListTimes
             MessageBox.Show("Print operation failed " & vbCrLf & excp.Message, "Printing Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ChkErr = 1
         End Try
+        pFont.Dispose() : pFont2.Dispose() : pFont_3_Header.Dispose() : pFont_4_SubHdr.Dispose()
     End Sub
 End Class

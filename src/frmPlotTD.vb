@@ -159,8 +159,10 @@ Public Class frmPlotTD
             'Working on drawing a line
             PlotTimes()                 'Redraw the geophone locations
             'Erase previous positions of line
-            Plt.DrawLine(New Pen(GrafBackColor, 2), XStart, YStart, XOld, YOld)
-            Plt.DrawLine(New Pen(Color.LightGray, 1), XStart, YStart, e.X, e.Y)  'New line position
+            Dim ErasePen As New Pen(GrafBackColor, 2), LinePen As New Pen(Color.LightGray, 1)
+            Plt.DrawLine(ErasePen, XStart, YStart, XOld, YOld)
+            Plt.DrawLine(LinePen, XStart, YStart, e.X, e.Y)  'New line position
+            ErasePen.Dispose() : LinePen.Dispose()
             picTD.Refresh()
             XOld = e.X
             YOld = e.Y
