@@ -801,9 +801,9 @@ Public Class frmPlotTD
         End If
 
         ' GetMaxTime's value is snapped again to a multiple of the screen tick step and pushed
-        ' above the largest arrival. For example, 510 gives 520 from GetMaxTime, then step 50
-        ' gives Ticks 10 and 500, which rises to 550. The printed axis uses GetMaxTime directly,
-        ' so the screen and paper scales can differ.
+        ' above the largest arrival. For example, 500 gives 520 from GetMaxTime, then step 50
+        ' gives Ticks 10 and 500, which rises to 550. The printed axis raises GetMaxTime only to a
+        ' whole number of its own 10 or 20 ms steps, so the screen and paper scales can differ.
         MaxTime = GetMaxTime()
 
         If MaxTime <= 100 Then
