@@ -214,7 +214,6 @@ Public Class frmGeoSec
         GetMaxDepth = TempDepth
     End Function
     Private Sub DrawGeoSection()
-        Dim AxisPen As New Pen(Color.Black, 1)
         Dim Corners(4) As PointF
         Dim FillCode As Long
         Dim FillPeriod As Long
@@ -232,13 +231,13 @@ Public Class frmGeoSec
         DepthAxisLen = picGeoSec.ClientSize.Height - picGeoSec.ClientSize.Height * 0.075F
         Dim Size As SizeF
         Dim X1, X2 As Single
-        Dim ZeroY, Y1, SlopeY1, SlopeY2 As Single
+        Dim Y1, SlopeY1, SlopeY2 As Single
         Dim Layer As Integer
         Dim Layers As Integer
         Dim FwdPoint As Integer
         Dim Side1, Side2 As Single
         ' Draw surface line:
-        ZeroY = 0 : Y1 = picGeoSec.ClientSize.Height - DepthAxisLen
+        Y1 = picGeoSec.ClientSize.Height - DepthAxisLen
         X1 = 0 : X2 = picGeoSec.ClientSize.Width : SlopeY1 = Y1 : SlopeY2 = SlopeY1
         Plt.DrawLine(New Pen(Color.Black, 2), X1, SlopeY1, X2, SlopeY2)
         Layers = Interfaces + 1 : yL = CInt(Y1) : FwdPoint = CInt(Y1)
@@ -311,7 +310,7 @@ Public Class frmGeoSec
             End If
         Next Layer
         'Dispose the objects:
-        Plt.Dispose() : Fonte.Dispose() : AxisPen.Dispose()
+        Plt.Dispose() : Fonte.Dispose()
     End Sub
     Private Sub frmGeoSec_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Try

@@ -69,7 +69,7 @@ Public Class frmPlotTD
 
     Private Sub picTD_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picTD.MouseDown
 
-        Dim Ap As Integer, Si As Integer
+        Dim Ap As Integer
 
         Ap = 5      'Buffer region to identify geophone
         ' Read-outs respond only when line drawing is off. The hit box is Ap pixels on each side
@@ -206,58 +206,32 @@ Public Class frmPlotTD
         Dim PrintFont As New Font("Arial", 14, FontStyle.Bold)
         Dim GrafTitle As String         'Graph's title
         Dim PrntLen As Single           'Length of printed object
-        Dim FontHeight As Single        'Printing font's height
-        Dim TLen As Single              'Length of time printing item
         Dim XstartPage As Single        'Starting x coordinate on page (inches)
         Dim YstartPage As Single        'Starting y coordinate of page (inches)
-        Dim XPage As Single             'Current x coordinate for printing (inches)
-        Dim YPage As Single             'Current y coordinate for printing (inches)
         Dim SecondFont As New Font("Arial", 12, FontStyle.Bold)
         Dim ThirdFont As New Font("Arial", 8, FontStyle.Bold)
-        Dim AxScale As Single           'Actual value of distance or time
         Dim AxLabl As String            'Axis Label
-        Dim PowerLim As Integer
-        Dim TickFract As Single         'Tick value relative to axis length
         Dim TickLen As Single           'Tick length on axis
-        Dim ActV As Single, ActD As Single, ActT As Single, Dval As String
-        Dim ActGD As Single, ActAT As String, ActLC As String
+        Dim ActD As Single, ActT As Single, Dval As String
+        Dim ActGD As Single
         Dim ActLA As String, ActLgnd As String, ActSp As Single
-        Dim SC As String
         Dim LblW As Single
         Dim TickNum As Integer
-        Dim TickScale As Single
-        Dim GraphScale As Single
         Dim XP As Single, YP As Single
         Dim DistCoor As Single, TimeCoor As Single
-        Dim BgnPntD As PointF, EndPntD As PointF
-        Dim BgnPntR As PointF, EndPntR As PointF
+        Dim BgnPntD As PointF, EndPntR As PointF
         Dim Sz As SizeF
         Dim HalfSz As Single            'Half the size of the rectangle
-        Dim PRc As RectangleF
         Dim PFile As String, ActuFile As String
-        Dim FName As String, FndLib As Integer
         Dim MarginWd As Single, LeftM As Single, RightM As Single
         Dim TopM As Single, BottomM As Single
         Dim PrintWdth As Single, PrintHght As Single
         Dim PgWth As Single, PgHt As Single
-        Dim AxesLim As Single, Multiply As Single
-        Dim ActLg As Single, lenSD As Integer, lenAT As Integer
-        Dim Scale As Single
-        Dim LgndSPnt As PointF, LgndAPnt As PointF
-        Dim LgndFPnt As PointF, LgndRPnt As PointF
         Dim ClmVal As String, ClmDep As String, ClmDor As String, ClmDip As String
-        Dim Blw As Single, ClmPos As Single, BlwP As Single
-        Dim ActTP As Single
-        Dim ActDP As Single
-        Dim CoorT As Single, ClmPosITM As Single, GraphDrawTM As Single
-        Dim ClmPosINRD As Single, ClmPosIDSC As Single, ClmPosIDP As Single
-        Dim LnBlw As Single, CntIDW As Single, CntIDF As Single
-        Dim DrawTimeForm As Single, BthPos As String, BthD As String
-        Dim BthV As String, BthT As String, BthG As String, BthA As String
         Dim DataBF As New Font("Arial", 10, FontStyle.Regular)
         Dim i As Integer
         Dim BoxLeft As Single, BoxTop As Single       'Upper left corner of parameter box
-        Dim BoxRight As Single, BoxBottom As Single   'Lower right corner of parameter box
+        Dim BoxBottom As Single                       'Bottom of parameter box
 
 #End Region
 
@@ -562,7 +536,6 @@ Public Class frmPlotTD
                         YstartPage = YstartPage + ActSp
                     End If
                 Next
-                BoxRight = XP + PgWth
                 BoxBottom = YstartPage + ActSp
                 e.Graphics.DrawRectangle(TDPen, BoxLeft, BoxTop, PgWth, BoxBottom - BoxTop)
             End If
@@ -579,8 +552,8 @@ Public Class frmPlotTD
     Private Sub PlotTimes()
         'This subroutine will plot the geophone locations on the TD curve
 
-        Dim Masp As Size, AP As Integer, GeophoneXY() As Integer, X As Single, Y As Single
-        Dim RecCornerXY As Point, Rct As Rectangle
+        Dim Masp As Size, AP As Integer, X As Single, Y As Single
+        Dim RecCornerXY As Point
 
         Masp = New Size(5, 5)                   'Size of geophone marker
         AP = 3
@@ -702,7 +675,6 @@ Public Class frmPlotTD
         Dim ycoor As Single
         Dim TickCoor As Single
         Dim str As String                                   'Numerical label for tick
-        Dim TickValue As Single                             'Value of tick
         Dim TickSpace As Single                             'Spacing between ticks
         Dim g As Graphics                                   'Screen where plot is done
         Dim i As Integer
@@ -784,7 +756,6 @@ Public Class frmPlotTD
         Dim Xaxis As Single                                 'x-coordinate of the time axis
         Dim YAxis As Single                                 'y-coordinate of the time axis
         Dim Ticks As Integer                                'Number of ticks on axis
-        Dim Rvstm As Boolean                                'Flag that reverse arrival time is longer
         Dim MyTickSize As SizeF = Nothing
         Dim txtX As Integer
         Dim txtY As Integer
@@ -918,38 +889,28 @@ Public Class frmPlotTD
         'Compute the arrival times
         '----------------------------------------------------------------------
 
-        Dim MuF As Single           'Factor used in computing depths
         Dim Ratio As Single         'Velocity of the layer below the interface
         Dim ForTime(,) As Single    'Time of arrival of first arrival in
         'forward shot
         Dim RvsTime(,) As Single    'Time of arrival of first arrival in
         'reverse shot
-        Dim bc As Single, fd As Single, FtF As Single 'Trig functions to work with
+        Dim bc As Single, fd As Single 'Trig functions to work with
         Dim DelF(,) As Single       'Layer thickness increments at each station
         Dim PntH() As Single        'Depths of the interfaces at a station
         Dim Angle() As Single       'Critical angle at the interface in radians
-        Dim R As Single
         Dim Theta() As Single       'Interface angle with horizonal in radians
-        Dim St() As Single
         Dim fb() As Single
-        Dim PntG(,) As Single
         Dim DelfF() As Single       'Actual thickness of a layer at a station
-        Dim semBF(,) As Single
         Dim semF() As Single        'Horizontal offset for second arrival from
         'the shot
         Dim semFG(,) As Single      'Horizontal offset for second arrival from
         'reference station
-        Dim vv As Single
         Dim v() As Single
-        Dim semfor() As Single
         Dim elem As Single
-        Dim LastStation As Integer
         Dim Rad As Double = (Math.PI / 180)
 
         Dim VF1(,) As Single        'Remaining horizontal distance along the interface
         Dim VF2(,) As Single        'Accumulated travel time
-        Dim VF3 As Single
-        Dim Offst As Single
         Dim onedthk As Single           'line depth
 
         ' n is shared state. GetMaxTime, DrawTimeAxis and the reverse indexing below all expect it
