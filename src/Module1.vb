@@ -89,7 +89,7 @@ Module Module1
         For i = 1 To Interfaces
             ' This is the inverse of ComputeRvsDepths, so the depths 20 and 11.25 over 100 give
             ' back about 5 degrees.
-            Dip(i) = CType(Math.Atan(CType((FwdDepth(i) - RvsDepth(i)) / SprdLen, Double)) / ConvFac, Single)
+            Dip(i) = CType(Math.Atan((FwdDepth(i) - RvsDepth(i)) / SprdLen) / ConvFac, Single)
         Next
     End Sub
 

@@ -616,8 +616,7 @@ Public Class frmGeoSec
         Dim OldImage As Image = PltWindow.Image
         PltWindow.Image = WindowImage
         If OldImage IsNot Nothing Then OldImage.Dispose()
-        Dim Plt As Graphics = Graphics.FromImage(WindowImage)
-        Return Plt
+        Return Graphics.FromImage(WindowImage)
     End Function
     ''' <summary>
     ''' HasMorePages is never set, so the section and report always print as a single page.

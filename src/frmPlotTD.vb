@@ -614,7 +614,7 @@ Public Class frmPlotTD
 
     Private Function GetMaxTime() As Single
 
-        Dim TotTime As Single, MxTm As Single
+        Dim TotTime As Single
         Dim TmLim As Single                 'Maximum time
 
         ' Only the shot-to-shot (reciprocal) times are checked, on the basis that they are the
@@ -652,9 +652,7 @@ Public Class frmPlotTD
             Loop
         End If
 
-        MxTm = TmLim
-
-        Return MxTm
+        Return TmLim
 
     End Function
 
@@ -1309,12 +1307,10 @@ Public Class frmPlotTD
     Private Function GetGraphicsObject() As Graphics
 
         Dim Bit As New Bitmap(picTD.Width, picTD.Height)
-        Dim Plt As Graphics
 
         picTD.Image = Bit
-        Plt = Graphics.FromImage(Bit)
 
-        Return Plt
+        Return Graphics.FromImage(Bit)
 
     End Function
 
