@@ -306,7 +306,7 @@ Public Class frmMain
 
             ' The file is limited to 1-5 interfaces and 1-48 geophones. The arrays below are sized
             ' from these counts.
-            If NumInterfTemp > 5 Then
+            If NumInterfTemp > MAXINTERFACES Then
                 HoldingString = "Number of INTERFACES exceeds maximum allowed!"
                 FileClose(FileNumber)
                 MessageBox.Show(HoldingString, "Data Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -320,7 +320,7 @@ Public Class frmMain
                 ChkErr = 1
                 Exit Sub
             End If
-            If NumPhonesTemp > 48 Then
+            If NumPhonesTemp > MAXPHONES Then
                 HoldingString = "Number of GEOPHONES exceeds maximum allowed!"
                 FileClose(FileNumber)
                 MessageBox.Show(HoldingString, "Data Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
