@@ -7,8 +7,8 @@ Imports System.Drawing.Drawing2D
 Public Class frmGeoSec
     Inherits System.Windows.Forms.Form
 
-    Private DepthAxisLen, DistAxisLen As Single
-    Private DistScale, TimeScale As Single
+    Private DepthAxisLen As Single
+    Private DistScale As Single
     Private MaxDist, MaxDepth As Single
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
         Dim FrmNewAxes As frmAxesDim

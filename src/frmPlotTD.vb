@@ -14,19 +14,16 @@ Public Class frmPlotTD
 
     'Public Declarations of variables with relevance throughout all subroutines
     Dim MaxTime As Single               'Maximum value of computed times
-    Dim Intercept() As Single           'Array of computed intercepts
     Dim GeoXY(,) As Integer             'Screen coordinates of phones
     Dim DistAxisLen As Single           'Length of distance axis in pixels
     Dim TimeAxisLen As Single           'Length of time axis in pixels
     Dim TimeScale As Single             'Scale of time axis ms per unit of distance
     Dim DistScale As Single
-    Dim DistLabel As String
     Dim XStart As Single                'Start of line segment
     Dim YStart As Single
     Dim XOld As Single                  'Previous end of line segment
     Dim YOld As Single
     Dim DrawLines As Boolean            'Flag telling if user wish to draw lines
-    Dim NumFaces As Integer             'Number of faces for print
     Dim Plt As Graphics
 
 
