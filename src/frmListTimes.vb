@@ -36,7 +36,7 @@ Public Class frmListTimes
 
     End Sub
     Private Sub frmListTimes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim i As Integer, col1 As Integer
+        Dim i As Integer, LastRow As Integer
         ' One row per geophone plus a forward shot row at the top and a reverse shot row at the
         ' bottom; 24 phones give 26 rows.
         sprdTimes.Sheets(0).RowCount = Phones + 2
@@ -68,12 +68,12 @@ Public Class frmListTimes
                 .Cells(i, 2).Value = FwdArrivals(i)
             Next
 
-            col1 = Phones + 1
+            LastRow = Phones + 1
             For i = 0 To Phones + 1
                 ' Reverse times are stored counting from the reverse shot, so row i reads
                 ' RvsArrivals(Phones + 1 - i); with 24 phones, row 1 reads index 24 and the
                 ' forward row reads index 25.
-                .Cells(i, 3).Value = RvsArrivals(col1 - i)
+                .Cells(i, 3).Value = RvsArrivals(LastRow - i)
             Next
             ' Row Phones + 1 would otherwise read RvsArrivals(0); the reverse shot's own time is
             ' written as zero instead.
@@ -137,40 +137,39 @@ Public Class frmListTimes
 
             PrintLocY = PrintLocY + NewLineSpace
             Dim temp As Single = 0.0F
-            ' Columns are placed in inches from the centred header's left edge: the offset goes at
-            ' xFwdTime, the forward time at xRvsTime and the reverse time at xAvg.
-            Dim xOffset As Single = PrintLocX + 0.4F
-            Dim xFwdTime As Single = PrintLocX + 1.4F
-            Dim xRvsTime As Single = PrintLocX + 2.9F
-            Dim xAvg As Single = PrintLocX + 4.7F
+            ' Columns are placed in inches from the centred header's left edge.
+            Dim xPhone As Single = PrintLocX + 0.4F
+            Dim xOffset As Single = PrintLocX + 1.4F
+            Dim xFwdTime As Single = PrintLocX + 2.9F
+            Dim xRvsTime As Single = PrintLocX + 4.7F
 
             'print offset zero data
             n = Phones + 1
 
             For i = 0 To Phones + 1
                 If i = 0 Then 'print forward line data
-                    e.Graphics.DrawString("Forward", pFont, Brushes.Black, xOffset - 0.2F, PrintLocY)
-                    e.Graphics.DrawString(temp.ToString("###0.0").PadLeft(6, " "c), pFont, Brushes.Black, xFwdTime, PrintLocY)
-                    e.Graphics.DrawString(temp.ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xRvsTime, PrintLocY)
+                    e.Graphics.DrawString("Forward", pFont, Brushes.Black, xPhone - 0.2F, PrintLocY)
+                    e.Graphics.DrawString(temp.ToString("###0.0").PadLeft(6, " "c), pFont, Brushes.Black, xOffset, PrintLocY)
+                    e.Graphics.DrawString(temp.ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xFwdTime, PrintLocY)
 
                     ' The forward shot row shows the reverse arrival at the forward shot point,
                     ' RvsArrivals(Phones + 1).
                     e.Graphics.DrawString( _
                     RvsArrivals(Phones + 1).ToString("###0.#0").PadLeft(7, " "c), _
-                    pFont, Brushes.Black, xAvg, PrintLocY)
+                    pFont, Brushes.Black, xRvsTime, PrintLocY)
                 ElseIf i > 0 And i <= Phones Then 'print geophone text
-                    e.Graphics.DrawString(i.ToString("##").PadLeft(2, " "c), pFont, Brushes.Black, xOffset, PrintLocY)
-                    e.Graphics.DrawString(PhoneSpacing(i).ToString("###0.0").PadLeft(6, " "c), pFont, Brushes.Black, xFwdTime, PrintLocY)
-                    e.Graphics.DrawString(FwdArrivals(i).ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xRvsTime, PrintLocY)
+                    e.Graphics.DrawString(i.ToString("##").PadLeft(2, " "c), pFont, Brushes.Black, xPhone, PrintLocY)
+                    e.Graphics.DrawString(PhoneSpacing(i).ToString("###0.0").PadLeft(6, " "c), pFont, Brushes.Black, xOffset, PrintLocY)
+                    e.Graphics.DrawString(FwdArrivals(i).ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xFwdTime, PrintLocY)
                     ' n is Phones + 1, so this matches the reversed indexing used for the grid.
-                    e.Graphics.DrawString(RvsArrivals(n - i).ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xAvg, PrintLocY)
+                    e.Graphics.DrawString(RvsArrivals(n - i).ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xRvsTime, PrintLocY)
                 ElseIf i = Phones + 1 Then 'print reverse line data
-                    e.Graphics.DrawString("Reverse", pFont, Brushes.Black, xOffset - 0.2F, PrintLocY)
-                    e.Graphics.DrawString(SprdLen.ToString("###0.0").PadLeft(6, " "c), pFont, Brushes.Black, xFwdTime, PrintLocY)
+                    e.Graphics.DrawString("Reverse", pFont, Brushes.Black, xPhone - 0.2F, PrintLocY)
+                    e.Graphics.DrawString(SprdLen.ToString("###0.0").PadLeft(6, " "c), pFont, Brushes.Black, xOffset, PrintLocY)
                     ' The reverse shot row shows the forward arrival at the reverse shot point,
                     ' FwdArrivals(Phones + 1).
-                    e.Graphics.DrawString(FwdArrivals(i).ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xRvsTime, PrintLocY)
-                    e.Graphics.DrawString(temp.ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xAvg, PrintLocY)
+                    e.Graphics.DrawString(FwdArrivals(i).ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xFwdTime, PrintLocY)
+                    e.Graphics.DrawString(temp.ToString("###0.#0").PadLeft(7, " "c), pFont, Brushes.Black, xRvsTime, PrintLocY)
                 End If
                 ' Rows step 0.15 in apart.
                 PrintLocY = PrintLocY + NewLineSpace * 0.75F 'shortest spacing is line height
