@@ -234,13 +234,13 @@ Public Class frmGeoSec
         Dim Y1, SlopeY1, SlopeY2 As Single
         Dim Layer As Integer
         Dim Layers As Integer
-        Dim FwdPoint As Integer
+        Dim yR As Integer
         Dim Side1, Side2 As Single
         ' Draw surface line:
         Y1 = picGeoSec.ClientSize.Height - DepthAxisLen
         X1 = 0 : X2 = picGeoSec.ClientSize.Width : SlopeY1 = Y1 : SlopeY2 = SlopeY1
         Plt.DrawLine(New Pen(Color.Black, 2), X1, SlopeY1, X2, SlopeY2)
-        Layers = Interfaces + 1 : yL = CInt(Y1) : FwdPoint = CInt(Y1)
+        Layers = Interfaces + 1 : yL = CInt(Y1) : yR = CInt(Y1)
         ' Each layer's blue component starts at 255 and drops by FillPeriod for the next layer, so
         ' five layers get 255, 215, 175, 135 and 95. FromArgb only accepts 0 to 255, so with the
         ' step of 20 at most 13 layers stay in range.
@@ -273,13 +273,13 @@ Public Class frmGeoSec
                 Plt.DrawString(Legend, Fonte, New SolidBrush(Color.White), LegendX, LegendY)
                 FillCode = FillCode - FillPeriod
                 ' Carries the left (forward) interface y in yL and the right (reverse) interface y
-                ' in FwdPoint into the next layer, rounded to whole pixels.
-                yL = CType(SlopeY1, Integer) : FwdPoint = CType(SlopeY2, Integer)
+                ' in yR into the next layer, rounded to whole pixels.
+                yL = CType(SlopeY1, Integer) : yR = CType(SlopeY2, Integer)
             ElseIf Layer > 1 And Layer < Layers Then
                 SlopeY1 = yL + DepthAxisLen * (FwdThick(Layer) / MaxDepth)
-                SlopeY2 = FwdPoint + DepthAxisLen * (RvsThick(Layer) / MaxDepth)
+                SlopeY2 = yR + DepthAxisLen * (RvsThick(Layer) / MaxDepth)
                 Corners(0).X = X1 : Corners(0).Y = yL
-                Corners(1).X = X2 : Corners(1).Y = FwdPoint
+                Corners(1).X = X2 : Corners(1).Y = yR
                 Corners(2).X = X2 : Corners(2).Y = SlopeY2 + 3
                 Corners(3).X = X1 : Corners(3).Y = SlopeY1 + 3
                 Plt.FillPolygon(New SolidBrush(Color.FromArgb(0, 0, CInt(FillCode))), Corners)
@@ -287,15 +287,15 @@ Public Class frmGeoSec
                 Legend = Vel(Layer).ToString("##,##0") & Vlbl
                 Size = Plt.MeasureString(Legend, Fonte)
                 LegendX = CType((picGeoSec.ClientSize.Width - Size.Width) / 2, Integer)
-                Side1 = (yL + FwdPoint) / 2 : Side2 = (SlopeY1 + SlopeY2) / 2
+                Side1 = (yL + yR) / 2 : Side2 = (SlopeY1 + SlopeY2) / 2
                 LegendY = CType(Side1 + (Side2 - Side1) / 2, Integer)
                 LegendY = CType(LegendY - Size.Height / 2, Integer)
                 Plt.DrawString(Legend, Fonte, New SolidBrush(Color.White), LegendX, LegendY)
                 FillCode = FillCode - FillPeriod
-                yL = CType(SlopeY1, Integer) : FwdPoint = CType(SlopeY2, Integer)
+                yL = CType(SlopeY1, Integer) : yR = CType(SlopeY2, Integer)
             ElseIf Layer = Layers Then
                 Corners(0).X = X1 : Corners(0).Y = yL
-                Corners(1).X = X2 : Corners(1).Y = FwdPoint
+                Corners(1).X = X2 : Corners(1).Y = yR
                 Corners(2).X = X2 : Corners(2).Y = picGeoSec.ClientSize.Height
                 Corners(3).X = X1 : Corners(3).Y = picGeoSec.ClientSize.Height
                 Plt.FillPolygon(New SolidBrush(Color.FromArgb(0, 0, CInt(FillCode))), Corners)
@@ -303,7 +303,7 @@ Public Class frmGeoSec
                 Legend = Vel(Layer).ToString("##,##0") & Vlbl
                 Size = Plt.MeasureString(Legend, Fonte)
                 LegendX = CType((picGeoSec.ClientSize.Width - Size.Width) / 2, Integer)
-                Side1 = (yL + FwdPoint) / 2 : Side2 = Y1 + DepthAxisLen
+                Side1 = (yL + yR) / 2 : Side2 = Y1 + DepthAxisLen
                 LegendY = CType(Side1 + (Side2 - Side1) / 2, Integer)
                 LegendY = CType(LegendY - Size.Height / 2, Integer)
                 Plt.DrawString(Legend, Fonte, New SolidBrush(Color.White), LegendX, LegendY)
@@ -340,7 +340,7 @@ Public Class frmGeoSec
         Dim TicValue As Single
         Dim TicSpacingX, TicSpacingY, DepthScale As Single
         Dim Labels As Integer     ' number of tic labels for each axis
-        Dim TextHeight, TextWidth As Single
+        Dim TextY, TextX As Single
         Dim Length As Single
         Dim GraphicHeight, GraphicWidth As Single
         Dim Xaxis As Integer
@@ -383,9 +383,9 @@ Public Class frmGeoSec
         End If
         'Print Title:
         Text = "Model Geosection" : LegSize = e.Graphics.MeasureString(Text, TitleFont)
-        TextWidth = LeftMargin + (PageWidth - LegSize.Width) / 2
-        TextHeight = TopMargin
-        e.Graphics.DrawString(Text, TitleFont, Brushes.Black, TextWidth, TextHeight)
+        TextX = LeftMargin + (PageWidth - LegSize.Width) / 2
+        TextY = TopMargin
+        e.Graphics.DrawString(Text, TitleFont, Brushes.Black, TextX, TextY)
         'Print the axes:
         PltTop = TopMargin + 0.35
         PltLeft = LeftMargin + (PageWidth - GraphicWidth) / 2
@@ -404,24 +404,24 @@ Public Class frmGeoSec
             PtX1 = PltLeft
             PtY = ZeroY + Depth * TicSpacingY
             e.Graphics.DrawLine(Pen, PtX1, PtY, PtX1 - Ticks, PtY)
-            TextWidth = PtX1 - 1.5 * Ticks - LegSize.Width : TextHeight = PtY - LegSize.Height / 2
-            e.Graphics.DrawString(Text, LabelFont, New SolidBrush(Color.Black), TextWidth, TextHeight)
+            TextX = PtX1 - 1.5 * Ticks - LegSize.Width : TextY = PtY - LegSize.Height / 2
+            e.Graphics.DrawString(Text, LabelFont, New SolidBrush(Color.Black), TextX, TextY)
             PtX1 = PltLeft + GraphicWidth
             e.Graphics.DrawLine(Pen, PtX1, PtY, PtX1 + Ticks, PtY)
-            TextWidth = PtX1 + 1.5 * Ticks : TextHeight = PtY - LegSize.Height / 2
-            e.Graphics.DrawString(Text, LabelFont, New SolidBrush(Color.Black), TextWidth, TextHeight)
+            TextX = PtX1 + 1.5 * Ticks : TextY = PtY - LegSize.Height / 2
+            e.Graphics.DrawString(Text, LabelFont, New SolidBrush(Color.Black), TextX, TextY)
         Next Depth
         'Print the depth axis title:
         If Units = "E" Then : Text = "Depth (ft)" : Else : Text = "Depth (m)" : End If
-        Length = LegSize.Width : TextWidth = PltLeft - Length * 2 : LegSize = e.Graphics.MeasureString(Text, AxisFont)
-        TextHeight = ZeroY + (GraphicHeight + LegSize.Width) / 2
-        e.Graphics.TranslateTransform(TextWidth, TextHeight)
+        Length = LegSize.Width : TextX = PltLeft - Length * 2 : LegSize = e.Graphics.MeasureString(Text, AxisFont)
+        TextY = ZeroY + (GraphicHeight + LegSize.Width) / 2
+        e.Graphics.TranslateTransform(TextX, TextY)
         e.Graphics.RotateTransform(270)
         e.Graphics.DrawString(Text, AxisFont, New SolidBrush(Color.Black), 0, 0)
-        TextWidth = PltLeft + GraphicWidth + 2 * Length
-        TextHeight = ZeroY + (GraphicHeight - LegSize.Width) / 2
+        TextX = PltLeft + GraphicWidth + 2 * Length
+        TextY = ZeroY + (GraphicHeight - LegSize.Width) / 2
         e.Graphics.ResetTransform()
-        e.Graphics.TranslateTransform(TextWidth, TextHeight)
+        e.Graphics.TranslateTransform(TextX, TextY)
         e.Graphics.RotateTransform(90)
         e.Graphics.DrawString(Text, AxisFont, New SolidBrush(Color.Black), 0, 0)
         e.Graphics.ResetTransform()
@@ -436,15 +436,15 @@ Public Class frmGeoSec
             e.Graphics.DrawLine(Pen, PtX1, PtY, PtX1, PtY + Ticks)
             TicValue = Xaxis * DistScale : Text = TicValue.ToString("###0.0")
             LegSize = e.Graphics.MeasureString(Text, LabelFont)
-            TextWidth = PtX1 - LegSize.Width / 2 : TextHeight = PtY + Ticks + LegSize.Height * 0.25
-            e.Graphics.DrawString(Text, LabelFont, New SolidBrush(Color.Black), TextWidth, TextHeight)
+            TextX = PtX1 - LegSize.Width / 2 : TextY = PtY + Ticks + LegSize.Height * 0.25
+            e.Graphics.DrawString(Text, LabelFont, New SolidBrush(Color.Black), TextX, TextY)
         Next Xaxis
         'Print the distance axis title:
         If Units = "E" Then : Text = "Distance (ft)" : Else : Text = "Distance (m)" : End If
         LegSize = e.Graphics.MeasureString(Text, AxisFont)
-        TextWidth = PltLeft + (GraphicWidth - LegSize.Width) / 2
-        TextHeight = PtY + (2 * LegSize.Height)
-        e.Graphics.DrawString(Text, AxisFont, New SolidBrush(Color.Black), TextWidth, TextHeight)
+        TextX = PltLeft + (GraphicWidth - LegSize.Width) / 2
+        TextY = PtY + (2 * LegSize.Height)
+        e.Graphics.DrawString(Text, AxisFont, New SolidBrush(Color.Black), TextX, TextY)
         'Draw the geologic section:
         Dim Corners(5) As PointF   ' Fill polygon. 
         ' The hatch pattern is picked by Layer - 1. Slot 6 is never set and holds HatchStyle value
@@ -476,9 +476,9 @@ Public Class frmGeoSec
                 e.Graphics.FillPolygon(New HatchBrush(FillPattern(Layer - 1), Color.Gray, Color.White), Corners)
                 'Print Velocity Labels:
                 Lbl = Vel(Layer).ToString("##,##0") & Vlbl : LegSize = e.Graphics.MeasureString(Lbl, AxisFont)
-                TextWidth = PltLeft + (GraphicWidth - LegSize.Width) / 2 : Side1 = ZeroY : Side2 = (SlopeY1 + SlopeY2) / 2
-                TextHeight = Side1 + (Side2 - Side1) / 2 : TextHeight = TextHeight - LegSize.Height / 2
-                e.Graphics.DrawString(Lbl, AxisFont, New SolidBrush(Color.Black), TextWidth, TextHeight)
+                TextX = PltLeft + (GraphicWidth - LegSize.Width) / 2 : Side1 = ZeroY : Side2 = (SlopeY1 + SlopeY2) / 2
+                TextY = Side1 + (Side2 - Side1) / 2 : TextY = TextY - LegSize.Height / 2
+                e.Graphics.DrawString(Lbl, AxisFont, New SolidBrush(Color.Black), TextX, TextY)
                 Y1 = SlopeY1 : Y2 = SlopeY2
             ElseIf Layer > 1 And Layer < Layers Then
                 SlopeY1 = Y1 + DepthAxisLen * (FwdThick(Layer) / MaxDepth)
@@ -496,9 +496,9 @@ Public Class frmGeoSec
                 e.Graphics.FillPolygon(New HatchBrush(FillPattern(Layer - 1), Color.Gray, Color.White), Corners)
                 'Print Velocity Labels:
                 Lbl = Vel(Layer).ToString("##,##0") & Vlbl : LegSize = e.Graphics.MeasureString(Lbl, AxisFont)
-                TextWidth = PltLeft + (GraphicWidth - LegSize.Width) / 2 : Side1 = (Y1 + Y2) / 2 : Side2 = (SlopeY1 + SlopeY2) / 2
-                TextHeight = Side1 + (Side2 - Side1) / 2 : TextHeight = TextHeight - LegSize.Height / 2
-                e.Graphics.DrawString(Lbl, AxisFont, New SolidBrush(Color.Black), TextWidth, TextHeight)
+                TextX = PltLeft + (GraphicWidth - LegSize.Width) / 2 : Side1 = (Y1 + Y2) / 2 : Side2 = (SlopeY1 + SlopeY2) / 2
+                TextY = Side1 + (Side2 - Side1) / 2 : TextY = TextY - LegSize.Height / 2
+                e.Graphics.DrawString(Lbl, AxisFont, New SolidBrush(Color.Black), TextX, TextY)
                 Y1 = SlopeY1 : Y2 = SlopeY2
             ElseIf Layer = Layers Then
                 Corners(0).X = mLeft
@@ -514,9 +514,9 @@ Public Class frmGeoSec
                 e.Graphics.FillPolygon(New HatchBrush(FillPattern(Layer - 1), Color.Gray, Color.White), Corners)
                 'Print Velocity Labels:
                 Lbl = Vel(Layer).ToString("##,##0") & Vlbl : LegSize = e.Graphics.MeasureString(Lbl, AxisFont)
-                TextWidth = PltLeft + (GraphicWidth - LegSize.Width) / 2 : Side1 = (Y1 + Y2) / 2 : Side2 = ZeroY + DepthAxisLen
-                TextHeight = Side1 + (Side2 - Side1) / 2 : TextHeight = TextHeight - LegSize.Height / 2
-                e.Graphics.DrawString(Lbl, AxisFont, New SolidBrush(Color.Black), TextWidth, TextHeight)
+                TextX = PltLeft + (GraphicWidth - LegSize.Width) / 2 : Side1 = (Y1 + Y2) / 2 : Side2 = ZeroY + DepthAxisLen
+                TextY = Side1 + (Side2 - Side1) / 2 : TextY = TextY - LegSize.Height / 2
+                e.Graphics.DrawString(Lbl, AxisFont, New SolidBrush(Color.Black), TextX, TextY)
             End If
         Next Layer
         ' Lbl still holds the last velocity label here. It is measured only to get the line height
@@ -526,13 +526,13 @@ Public Class frmGeoSec
             LineHeight = LegSize.Height * 1.2
             GraphicWidth = 6 : PltLeft = LeftMargin + (PageWidth - GraphicWidth) / 2
             mLeft = PltLeft - 0.1 : mTop = ZeroY + DepthAxisLen + 1
-            TextWidth = PltLeft + 0.1 : NewY = mTop + LineHeight
+            TextX = PltLeft + 0.1 : NewY = mTop + LineHeight
             Text = ProjTitle
             ' Titles longer than 40 characters are cut to 40 and marked with "...".
             If ProjTitle.Length > 40 Then
-                e.Graphics.DrawString("Project Title:  " & Text.Substring(0, 40) & "...", LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
+                e.Graphics.DrawString("Project Title:  " & Text.Substring(0, 40) & "...", LegendFont, New SolidBrush(Color.Black), TextX, NewY)
             Else
-                e.Graphics.DrawString("Project Title:  " & ProjTitle, LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
+                e.Graphics.DrawString("Project Title:  " & ProjTitle, LegendFont, New SolidBrush(Color.Black), TextX, NewY)
             End If
             NewY = NewY + LineHeight
             Dim FileName As String
@@ -544,27 +544,27 @@ Public Class frmGeoSec
                 ' "\line1.dat" prints as its first three characters, then "....", then
                 ' "\line1.dat".
                 FileToPrint = TTFileName.Substring(0, 3) & "...." & TTFileName.Substring(TTFileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
-                e.Graphics.DrawString("File Name:  " & FileToPrint, LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
+                e.Graphics.DrawString("File Name:  " & FileToPrint, LegendFont, New SolidBrush(Color.Black), TextX, NewY)
             Else
-                e.Graphics.DrawString("File Name:  " & FileName, LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
+                e.Graphics.DrawString("File Name:  " & FileName, LegendFont, New SolidBrush(Color.Black), TextX, NewY)
             End If
             NewY = NewY + LineHeight
             Str = "Number of Interfaces:  " & Interfaces
-            e.Graphics.DrawString(Str, LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
+            e.Graphics.DrawString(Str, LegendFont, New SolidBrush(Color.Black), TextX, NewY)
             ' Side1 saves this row's y so the right-hand column item is drawn on the same line.
             NewY = NewY + LineHeight : Side1 = NewY
             Str = "Forward Shot Offset:  " & FwdOffset & Dlbl
-            e.Graphics.DrawString(Str, LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
+            e.Graphics.DrawString(Str, LegendFont, New SolidBrush(Color.Black), TextX, NewY)
             ' The second column starts at half the 6 inch report width.
-            TextWidth = PltLeft + GraphicWidth / 2 : NewY = Side1
+            TextX = PltLeft + GraphicWidth / 2 : NewY = Side1
             Str = "Reverse Shot Offset:  " & RvsOffset & Dlbl
-            e.Graphics.DrawString(Str, LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
-            TextWidth = PltLeft + 0.1 : NewY = NewY + LineHeight : Side1 = NewY
+            e.Graphics.DrawString(Str, LegendFont, New SolidBrush(Color.Black), TextX, NewY)
+            TextX = PltLeft + 0.1 : NewY = NewY + LineHeight : Side1 = NewY
             Str = "Geophone Spacing:  " & ConstSpac & Dlbl
-            e.Graphics.DrawString(Str, LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
-            TextWidth = PltLeft + GraphicWidth / 2 : NewY = Side1
+            e.Graphics.DrawString(Str, LegendFont, New SolidBrush(Color.Black), TextX, NewY)
+            TextX = PltLeft + GraphicWidth / 2 : NewY = Side1
             Str = "Total Spread Length:  " & SprdLen & Dlbl
-            e.Graphics.DrawString(Str, LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
+            e.Graphics.DrawString(Str, LegendFont, New SolidBrush(Color.Black), TextX, NewY)
             'Draw table for seismic velocities and layer depths:
             Dim VelItem As String
             If Units = "E" Then
@@ -573,10 +573,10 @@ Public Class frmGeoSec
                 VelItem = "Layer     Velocity (m/s)      Fwd Depth (m)      Rvs Depth (m)      Dip (deg)"
             End If
             LegSize = e.Graphics.MeasureString(VelItem, LegendFont)
-            TextWidth = PltLeft + (GraphicWidth - LegSize.Width) / 2
+            TextX = PltLeft + (GraphicWidth - LegSize.Width) / 2
             NewY = NewY + (LineHeight * 2)
-            e.Graphics.DrawString(VelItem, New Font("Arial", 10, FontStyle.Underline), New SolidBrush(Color.Black), TextWidth, NewY)
-            TextWidth = PltLeft + 0.1
+            e.Graphics.DrawString(VelItem, New Font("Arial", 10, FontStyle.Underline), New SolidBrush(Color.Black), TextX, NewY)
+            TextX = PltLeft + 0.1
             NewY = NewY + LineHeight
             ' Uses Module1.Layers, not the local Layers computed from Interfaces. The last row
             ' prints only the velocity, with no depth or dip.
@@ -589,17 +589,17 @@ Public Class frmGeoSec
                     Lbl5 = Dip(Layer).ToString("##0.0")
                     ' Column offsets are inches from PltLeft, placed to sit under the header text.
                     ' PadLeft only roughly right-aligns numbers in the proportional Arial font.
-                    TextWidth = PltLeft + 1 : e.Graphics.DrawString(Lbl1, LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
-                    TextWidth = PltLeft + 1.55 : e.Graphics.DrawString(Lbl2.PadLeft(8), LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
-                    TextWidth = PltLeft + 2.65 : e.Graphics.DrawString(Lbl3.PadLeft(7), LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
-                    TextWidth = PltLeft + 3.75 : e.Graphics.DrawString(Lbl4.PadLeft(7), LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
-                    TextWidth = PltLeft + 4.65 : e.Graphics.DrawString(Lbl5.PadLeft(5), LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
+                    TextX = PltLeft + 1 : e.Graphics.DrawString(Lbl1, LegendFont, New SolidBrush(Color.Black), TextX, NewY)
+                    TextX = PltLeft + 1.55 : e.Graphics.DrawString(Lbl2.PadLeft(8), LegendFont, New SolidBrush(Color.Black), TextX, NewY)
+                    TextX = PltLeft + 2.65 : e.Graphics.DrawString(Lbl3.PadLeft(7), LegendFont, New SolidBrush(Color.Black), TextX, NewY)
+                    TextX = PltLeft + 3.75 : e.Graphics.DrawString(Lbl4.PadLeft(7), LegendFont, New SolidBrush(Color.Black), TextX, NewY)
+                    TextX = PltLeft + 4.65 : e.Graphics.DrawString(Lbl5.PadLeft(5), LegendFont, New SolidBrush(Color.Black), TextX, NewY)
                     NewY = NewY + LineHeight
                 Else
                     Lbl1 = Layer.ToString("#")
                     Lbl2 = Vel(Layer).ToString("##,##0.0")
-                    TextWidth = PltLeft + 1 : e.Graphics.DrawString(Lbl1, LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
-                    TextWidth = PltLeft + 1.55 : e.Graphics.DrawString(Lbl2.PadLeft(8), LegendFont, New SolidBrush(Color.Black), TextWidth, NewY)
+                    TextX = PltLeft + 1 : e.Graphics.DrawString(Lbl1, LegendFont, New SolidBrush(Color.Black), TextX, NewY)
+                    TextX = PltLeft + 1.55 : e.Graphics.DrawString(Lbl2.PadLeft(8), LegendFont, New SolidBrush(Color.Black), TextX, NewY)
                     NewY = NewY + LineHeight
                 End If
             Next Layer 'Velocity layers
