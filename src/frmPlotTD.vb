@@ -210,7 +210,7 @@ Public Class frmPlotTD
         Dim AxLabl As String            'Axis Label
         Dim TickLen As Single           'Tick length on axis
         Dim ActD As Single, ActT As Single, Dval As String
-        Dim ActGD As Single
+        Dim RowY As Single
         Dim ActLA As String, ActLgnd As String, ActSp As Single
         Dim LblW As Single
         Dim TickNum As Integer
@@ -224,7 +224,7 @@ Public Class frmPlotTD
         Dim TopM As Single, BottomM As Single
         Dim PrintWdth As Single, PrintHght As Single
         Dim PgWth As Single, PgHt As Single
-        Dim ClmVal As String, ClmDep As String, ClmDor As String, ClmDip As String
+        Dim ClmVal As String, ClmDep As String, ClmRvsDep As String, ClmDip As String
         Dim DataBF As New Font("Arial", 10, FontStyle.Regular)
         Dim i As Integer
         Dim BoxLeft As Single, BoxTop As Single       'Upper left corner of parameter box
@@ -473,22 +473,22 @@ Public Class frmPlotTD
                 e.Graphics.DrawString("Number of Layers:  " & Layers, DataBF, New SolidBrush(Color.Black), XstartPage, YstartPage)
 
                 YstartPage = YstartPage + ActSp
-                ActGD = YstartPage
+                RowY = YstartPage
                 e.Graphics.DrawString("Forward Shot Offset:  " & FwdOffset & Dlbl, DataBF, New SolidBrush(Color.Black), XstartPage, YstartPage)
 
-                ' ActGD holds the row's y so that two values can be printed side by side, the
+                ' RowY holds the row's y so that two values can be printed side by side, the
                 ' second at half the box width.
                 XstartPage = XP + PgWth / 2
-                YstartPage = ActGD
+                YstartPage = RowY
                 e.Graphics.DrawString("Reverse Shot Offset:  " & RvsOffset & Dlbl, DataBF, New SolidBrush(Color.Black), XstartPage, YstartPage)
 
                 XstartPage = XP + 0.1
                 YstartPage = YstartPage + ActSp
-                ActGD = YstartPage
+                RowY = YstartPage
                 e.Graphics.DrawString("Geophone Spacing:  " & ConstSpac & Dlbl, DataBF, New SolidBrush(Color.Black), XstartPage, YstartPage)
 
                 XstartPage = XP + PgWth / 2
-                YstartPage = ActGD
+                YstartPage = RowY
                 e.Graphics.DrawString("Total Spread Length:  " & SprdLen & Dlbl, DataBF, New SolidBrush(Color.Black), XstartPage, YstartPage)
 
                 If Units = "E" Then
@@ -510,7 +510,7 @@ Public Class frmPlotTD
                         ActLA = i.ToString("#")
                         ClmVal = Vel(i).ToString("##,##0.0")
                         ClmDep = FwdDepth(i).ToString("#,##0.0")
-                        ClmDor = RvsDepth(i).ToString("#,##0.0")
+                        ClmRvsDep = RvsDepth(i).ToString("#,##0.0")
                         ClmDip = Dip(i).ToString("##0.0")
                         XstartPage = XP + 1
                         e.Graphics.DrawString(ActLA, DataBF, New SolidBrush(Color.Black), XstartPage, YstartPage)
@@ -519,7 +519,7 @@ Public Class frmPlotTD
                         XstartPage = XP + 2.65
                         e.Graphics.DrawString(ClmDep.PadLeft(7), DataBF, New SolidBrush(Color.Black), XstartPage, YstartPage)
                         XstartPage = XP + 3.75
-                        e.Graphics.DrawString(ClmDor.PadLeft(7), DataBF, New SolidBrush(Color.Black), XstartPage, YstartPage)
+                        e.Graphics.DrawString(ClmRvsDep.PadLeft(7), DataBF, New SolidBrush(Color.Black), XstartPage, YstartPage)
                         XstartPage = XP + 4.65
                         e.Graphics.DrawString(ClmDip.PadLeft(5), DataBF, New SolidBrush(Color.Black), XstartPage, YstartPage)
                         YstartPage = YstartPage + ActSp
@@ -549,10 +549,10 @@ Public Class frmPlotTD
     Private Sub PlotTimes()
         'This subroutine will plot the geophone locations on the TD curve
 
-        Dim Masp As Size, AP As Integer, X As Single, Y As Single
+        Dim MarkerSize As Size, AP As Integer, X As Single, Y As Single
         Dim RecCornerXY As Point
 
-        Masp = New Size(5, 5)                   'Size of geophone marker
+        MarkerSize = New Size(5, 5)             'Size of geophone marker
         AP = 3
 
         ' Re-sized on every redraw. Columns 1 and 2 hold the forward x and y, and columns 3 and 4
@@ -579,7 +579,7 @@ Public Class frmPlotTD
             GeoXY(i, 2) = Y
 
             RecCornerXY = New Point(X - AP, Y - AP)
-            Plt.FillRectangle(Brushes.Red, New Rectangle(RecCornerXY, Masp))
+            Plt.FillRectangle(Brushes.Red, New Rectangle(RecCornerXY, MarkerSize))
         Next
 
         For i = 1 To Phones + 1
@@ -597,7 +597,7 @@ Public Class frmPlotTD
             GeoXY(i, 4) = Y
 
             RecCornerXY = New Point(X - AP, Y - AP)
-            Plt.FillRectangle(Brushes.Red, New Rectangle(RecCornerXY, Masp))
+            Plt.FillRectangle(Brushes.Red, New Rectangle(RecCornerXY, MarkerSize))
 
         Next
 
@@ -884,7 +884,7 @@ Public Class frmPlotTD
         'Compute the arrival times
         '----------------------------------------------------------------------
 
-        Dim Ratio As Single         'Velocity of the layer below the interface
+        Dim RefrVel As Single       'Velocity of the layer below the interface
         Dim ForTime(,) As Single    'Time of arrival of first arrival in
         'forward shot
         Dim RvsTime(,) As Single    'Time of arrival of first arrival in
@@ -906,7 +906,7 @@ Public Class frmPlotTD
 
         Dim VF1(,) As Single        'Remaining horizontal distance along the interface
         Dim VF2(,) As Single        'Accumulated travel time
-        Dim onedthk As Single           'line depth
+        Dim ShotDist As Single          'Distance from the shot along the surface
 
         ' n is shared state. GetMaxTime, DrawTimeAxis and the reverse indexing below all expect it
         ' to equal Phones + 1.
@@ -946,13 +946,13 @@ Public Class frmPlotTD
             'Compute layer depths
             For i = 1 To (Phones + 1)
                 If i < Phones + 1 Then
-                    onedthk = PhoneSpacing(i)
+                    ShotDist = PhoneSpacing(i)
                 ElseIf i > Phones Then
-                    onedthk = SprdLen
+                    ShotDist = SprdLen
                 End If
 
                 For j = 1 To Interfaces
-                    bc = Math.Tan(Theta(j)) * onedthk
+                    bc = Math.Tan(Theta(j)) * ShotDist
                     If Dip(j) = 0 Then
                         PntH(j) = FwdDepth(j) 'For zero dip the depths are the same across the surface
                     ElseIf Dip(j) > 0 Then
@@ -991,14 +991,14 @@ Public Class frmPlotTD
 
             For i = 1 To Phones + 1
                 If i <= Phones Then
-                    onedthk = PhoneSpacing(i)     'Distance from forward shot to ith phone
+                    ShotDist = PhoneSpacing(i)    'Distance from forward shot to ith phone
                 ElseIf i > Phones Then
-                    onedthk = SprdLen
+                    ShotDist = SprdLen
                 End If
 
                 ' This is the direct-wave time in the top layer, t = x / v1. It is the starting
                 ' candidate for the first arrival at every station.
-                ForTime(i, 1) = onedthk / v(1)            'Sum of the times of first arrival from layer 1
+                ForTime(i, 1) = ShotDist / v(1)           'Sum of the times of first arrival from layer 1
                 RvsTime(i, 1) = (SprdLen - PhoneSpacing(n - i)) / v(1) 'Reverse station i is geophone n - i, this far from the reverse shot
             Next
 
@@ -1018,13 +1018,13 @@ Public Class frmPlotTD
             ' and fd describe the leg under each station. Both must be rebuilt from i = 1 for
             ' every j, because Angle changes with the refractor velocity.
             For j = 1 To Interfaces             'Number of interfaces cycle
-                Ratio = v(j + 1)                'Velocity below the interface
+                RefrVel = v(j + 1)              'Velocity below the interface
                 For i = 1 To j                  'Interface cycle
                     ' Angle(i) is the critical angle in layer i for a head wave along interface j,
                     ' from Snell's law: sin(Angle) = v(i) / v(j+1). A real angle needs every layer
                     ' above to be slower than v(j+1), so velocities are expected to increase with
                     ' depth.
-                    Angle(i) = Arcsin(v(i) / Ratio)         'Angle of entry on interface (used in Snell's law)
+                    Angle(i) = Arcsin(v(i) / RefrVel)       'Angle of entry on interface (used in Snell's law)
                     If j <> 1 Then          'for interfaces not at top of model
                         If i = 1 Then                       'First interface only - non specific for slope
                             If Dip(i) >= 0 Then              'Increasing slope
@@ -1057,9 +1057,9 @@ Public Class frmPlotTD
                     For k = 1 To (Phones + 1)
                         If k <> Phones + 1 Then
                             'sum of all segments until phone
-                            onedthk = PhoneSpacing(k)
+                            ShotDist = PhoneSpacing(k)
                         Else
-                            onedthk = SprdLen
+                            ShotDist = SprdLen
                         End If
 
                         If j <> 1 Then
@@ -1112,7 +1112,7 @@ Public Class frmPlotTD
                         ' 278.8/4.5 = 104.4 ms. This matches x/v2 + 2h*cos(Angle)/v1.
                         If i = 1 Then
                             'this code is for the first interface
-                            VF1(k, i) = onedthk * Math.Cos(Theta(i)) - (fb(i) + DelfF(k)) _
+                            VF1(k, i) = ShotDist * Math.Cos(Theta(i)) - (fb(i) + DelfF(k)) _
                                   * Math.Tan(Angle(i))
                             VF2(k, i) = (fb(i) + DelfF(k)) / (v(i) * Math.Cos(Angle(i)))
                         Else
@@ -1126,7 +1126,7 @@ Public Class frmPlotTD
                         ' i = j.
                         If i = j Then
                             'add the time travelled along the refracting interface
-                            VF2(k, i) = VF2(k, i) + VF1(k, i) / Ratio
+                            VF2(k, i) = VF2(k, i) + VF1(k, i) / RefrVel
                             ForTime(k, j + 1) = VF2(k, i)
                         End If
 
@@ -1168,9 +1168,9 @@ Public Class frmPlotTD
                 DelfF(k) = DelF(n - k + 1, 1) * Math.Cos(Theta(1))
             Next
             For j = 1 To Interfaces
-                Ratio = v(j + 1)
+                RefrVel = v(j + 1)
                 For i = 1 To j
-                    Angle(i) = Arcsin(v(i) / Ratio)
+                    Angle(i) = Arcsin(v(i) / RefrVel)
                     If j <> 1 Then
                         If i = 1 Then
                             If Dip(i) >= 0 Then    'for positive dip
@@ -1205,9 +1205,9 @@ Public Class frmPlotTD
                             ' PhoneSpacing(n - k) is the k-th geophone counted back from the far
                             ' end. Its distance from the reverse shot is SprdLen minus its forward
                             ' distance.
-                            onedthk = SprdLen - PhoneSpacing(n - k)
+                            ShotDist = SprdLen - PhoneSpacing(n - k)
                         Else
-                            onedthk = SprdLen
+                            ShotDist = SprdLen
                         End If
                         If j <> 1 Then
                             If i = 1 Then
@@ -1236,7 +1236,7 @@ Public Class frmPlotTD
                         End If
 
                         If i = 1 Then
-                            VF1(k, i) = onedthk * Math.Cos(Theta(i)) - (fb(i) + DelfF(k)) * Math.Tan(Angle(i))
+                            VF1(k, i) = ShotDist * Math.Cos(Theta(i)) - (fb(i) + DelfF(k)) * Math.Tan(Angle(i))
                             VF2(k, i) = (fb(i) + DelfF(k)) / (v(i) * Math.Cos(Angle(i)))
                         Else
                             VF1(k, i) = VF1(k, i - 1) * Math.Cos(Theta(i) - Theta(i - 1)) - _
@@ -1244,7 +1244,7 @@ Public Class frmPlotTD
                             VF2(k, i) = VF2(k, i - 1) + (fb(i) + fd) / (v(i) * Math.Cos(Angle(i)))
                         End If
                         If i = j Then
-                            VF2(k, i) = VF2(k, i) + VF1(k, i) / Ratio
+                            VF2(k, i) = VF2(k, i) + VF1(k, i) / RefrVel
                             RvsTime(k, j + 1) = VF2(k, i)
                         End If
                     Next
