@@ -48,8 +48,8 @@ Module Module1
         Arcsin = CType(Math.Atan(S / Math.Sqrt(1.0 - S * S)), Single)
     End Function
     Public Sub ComputeRvsDepths()
-        Dim Tempth As Double
-        Dim RRR As Single
+        Dim TanDip As Double
+        Dim DepthChange As Single
         Dim ConvFac As Double = Math.PI / 180
         For i = 1 To Interfaces
             If Dip(i) = 0 Then
@@ -57,13 +57,13 @@ Module Module1
             ElseIf Dip(i) > 0 Then
                 ' A positive dip makes the interface shallower at the reverse end. Example: dip 5,
                 ' SprdLen 100 gives tan(5°)*100 ≈ 8.75, so FwdDepth 20 becomes RvsDepth ≈ 11.25.
-                Tempth = Math.Tan(ConvFac * Math.Abs(Dip(i)))
-                RRR = CType(Tempth * SprdLen, Single)
-                RvsDepth(i) = FwdDepth(i) - RRR
+                TanDip = Math.Tan(ConvFac * Math.Abs(Dip(i)))
+                DepthChange = CType(TanDip * SprdLen, Single)
+                RvsDepth(i) = FwdDepth(i) - DepthChange
             ElseIf Dip(i) < 0 Then
-                Tempth = Math.Tan(ConvFac * Math.Abs(Dip(i)))
-                RRR = CType(Tempth * SprdLen, Single)
-                RvsDepth(i) = FwdDepth(i) + RRR
+                TanDip = Math.Tan(ConvFac * Math.Abs(Dip(i)))
+                DepthChange = CType(TanDip * SprdLen, Single)
+                RvsDepth(i) = FwdDepth(i) + DepthChange
             End If
         Next
         ' Checks stop at the first bad interface. ChkErr is only ever set to 1 here, so the caller
